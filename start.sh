@@ -24,8 +24,9 @@ fi
 
 # ASP.NET: fastcgi-mono-server4 serving src/ as the application's root.
 if [ -f "$run/fastcgi.pid" ]; then
-    kill "$(cat "$run/fastcgi.pid")" 2>/dev/null || true
-    while ss -ltn | grep -q '127.0.0.1:9000 '; do sleep 1; done
+    old=$(cat "$run/fastcgi.pid")
+    kill "$old" 2>/dev/null || true
+    while kill -0 "$old" 2>/dev/null; do sleep 1; done
 fi
 nohup fastcgi-mono-server4 /applications=/:"$root/src" /socket=tcp:127.0.0.1:9000 \
     >"$run/fastcgi.log" 2>&1 </dev/null &
