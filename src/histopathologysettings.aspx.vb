@@ -33,7 +33,7 @@ Partial Public Class LabResult_HistopathologySettings
                 lblFieldName = DirectCast(GrdColumns.Items(intICounter).FindControl("lblFieldName"), Label)
                 lblSlno = DirectCast(GrdColumns.Items(intICounter).FindControl("lblSlno"), Label)
                 chkstatus = DirectCast(GrdColumns.Items(intICounter).FindControl("chkEnable"), CheckBox)
-                objSetting.Dsipaly = txtDispName.Text
+                objSetting.DisplayName = txtDispName.Text
                 objSetting.RealName = lblFieldName.Text
                 ' CInt throws if the label text is not numeric, and the exception is reported as a
                 ' save error.

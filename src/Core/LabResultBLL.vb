@@ -29,7 +29,7 @@ Namespace Cylaza.Sysatro.CAS.Core
                 Using tran As NpgsqlTransaction = con.BeginTransaction()
                     For Each setting As HistopatholySettingDTO In settings
                         Using cmd As New NpgsqlCommand("UPDATE histopathology_settings SET hpc_dispname = @dispname, hpc_status = @status WHERE hp_slno = @slno", con, tran)
-                            cmd.Parameters.AddWithValue("dispname", setting.Dsipaly)
+                            cmd.Parameters.AddWithValue("dispname", setting.DisplayName)
                             cmd.Parameters.AddWithValue("status", setting.Status.ToString())
                             cmd.Parameters.AddWithValue("slno", setting.Slno)
                             If cmd.ExecuteNonQuery() <> 1 Then Return False

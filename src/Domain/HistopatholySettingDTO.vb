@@ -3,7 +3,7 @@ Namespace Cylaza.Sysatro.CAS.Domain
     Public Class HistopatholySettingDTO
         Public Property Slno As Integer
         Public Property RealName As String
-        Public Property Dsipaly As String
+        Public Property DisplayName As String
         Public Property Status As Char
     End Class
 End Namespace
