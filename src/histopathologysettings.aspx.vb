@@ -69,9 +69,7 @@ Partial Public Class LabResult_HistopathologySettings
     Private Sub LoadGrid()
         Try
             Dim objLabResBll As New LabResultBLL
-            Dim tbl As New DataTable
-            tbl = objLabResBll.GetHistopathologySettings
-            GrdColumns.DataSource = tbl
+            GrdColumns.DataSource = objLabResBll.GetHistopathologySettings
             GrdColumns.DataBind()
             btnSave.Disabled = False
         Catch ex As Exception
