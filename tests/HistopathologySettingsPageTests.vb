@@ -47,11 +47,12 @@ Public Class HistopathologySettingsPageTests
     Public Sub Save_StoresEditedDisplayNameAndCheckboxAndShowsThem()
         Dim page = GetPage()
         Dim first = ParseRows(page)(0)
+        Dim edit As Func(Of SettingRow, SettingRow) = Function(row) If(row.Slno = first.Slno, row.With("Edited name", False), row)
 
-        Dim response = PostSave(page, Function(row) If(row.Slno = first.Slno, row.With("Edited name", False), row))
+        Dim response = PostSave(page, edit)
 
         Assert.Contains("ShowError('Info','Settings updated ');", response)
-        Dim expected = _storedRows.Select(Function(row) If(row.Slno = first.Slno, row.With("Edited name", False), row)).ToList()
+        Dim expected = _storedRows.Select(edit).ToList()
         Assert.Equal(expected, ReadTable())
         Assert.Equal(expected, ParseRows(response))
     End Sub
